@@ -323,6 +323,7 @@ Public Class fm_EMoney
         End Select
         ' Kept for Timer_Mishori to hand over to fm_Menu.
         txt_cService.Text = cService
+        Mishori_FromClose_Timer_Start()
 
     End Sub
 

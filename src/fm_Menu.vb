@@ -79,7 +79,7 @@ Public Class fm_Menu
 
     Private Sub cmd_qr_Click(sender As Object, e As EventArgs) Handles cmd_qr.Click
         Dim q_result As Boolean = True
-        Dim app As String = My.Application.Info.DirectoryPath & "\qr_payment.exe "
+        Dim app As String = My.Application.Info.DirectoryPath & "\qr_payment.exe"
         Dim processInfo As ProcessStartInfo = New ProcessStartInfo()
         processInfo.FileName = app
         ' All four values go as one comma-separated argument in this order: amount, limit, receipt
