@@ -29,6 +29,7 @@ Friend Class Cashier
         If ini = "" AndAlso ini IsNot Nothing Then IO.File.Delete(IniPath)
         If ini <> "" Then IO.File.WriteAllText(IniPath, ini)
         If IO.File.Exists(ResultPath) Then IO.File.Delete(ResultPath)
+        Kyoutu.KessaiSHU = 0
         answering.Start()
     End Sub
 
@@ -63,23 +64,34 @@ Friend Class Cashier
     End Sub
 
     Private Sub answering_Tick(sender As Object, e As EventArgs) Handles answering.Tick
+        Dim boxes As Integer = 0
         For Each shown As Form In Application.OpenForms.Cast(Of Form).ToList()
             Dim text = shown.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If text IsNot Nothing Then
                 Messages.Add(CStr(text.GetValue(shown)))
                 shown.Close()
-            ElseIf DateTime.Now > deadline Then
+                boxes += 1
+            End If
+        Next
+        ' A screen under a message box waits, as the cashier must, until the box is answered.
+        If boxes > 0 Then Return
+        For Each shown As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If DateTime.Now > deadline Then
                 shown.Close()
             ElseIf shown.Visible Then
                 Dim [step] = steps.FirstOrDefault(Function(s) s.Key Is shown.GetType())
                 If [step].Key Is Nothing Then Continue For
                 steps.Remove([step])
-                Try
-                    [step].Value.Invoke(shown)
-                Catch ex As Exception
-                    stepError = ex
-                    deadline = DateTime.Now
-                End Try
+                ' Posted, not run in the tick: Mono does not tick a timer again while its handler runs.
+                shown.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        Try
+                            [step].Value.Invoke(shown)
+                        Catch ex As Exception
+                            stepError = ex
+                            deadline = DateTime.Now
+                        End Try
+                    End Sub))
             End If
         Next
     End Sub
