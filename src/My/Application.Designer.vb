@@ -19,6 +19,9 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.poscad.fm_Menu
+            ' Under Mono, Application.Exit from a dialog's loop (a payment screen's exit timer) closes
+            ' every form but ends only that loop, and the main loop waits for the menu that is gone.
+            AddHandler Global.System.Windows.Forms.Application.Idle, Sub() If Me.MainForm.IsDisposed Then End
         End Sub
     End Class
 End Namespace
