@@ -338,7 +338,7 @@ Public Class fm_eMonyMishori
     ''' For QUICPay, iD and PiTaPa the on-screen rule treats an unknown result as not completed, so
     ''' closing as completed is disabled for them.
     ''' </summary>
-    Private Sub cmb_service_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_service.TextChanged
+    Private Sub cmb_service_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_service.TextChanged, cmb_service.SelectedIndexChanged
         Select Case cmb_service.Text
             Case "QUICPay"
                 cmd_shuuryou_seiritu.Enabled = False

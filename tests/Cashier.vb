@@ -56,11 +56,16 @@ Friend Class Cashier
     ''' Returns when the click returns; every screen is closed after the given seconds.
     ''' </summary>
     Sub Click(Of T As Form)(button As Button, act As Action(Of T), Optional seconds As Double = 20)
-        steps.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(DirectCast(f, T))))
+        OnShown(act)
         deadline = DateTime.Now.AddSeconds(seconds)
         button.PerformClick()
         deadline = DateTime.MaxValue
         If stepError IsNot Nothing Then Throw New Exception("A step on the screen failed", stepError)
+    End Sub
+
+    ''' <summary>Does act on the next screen of type T once it is shown.</summary>
+    Sub OnShown(Of T As Form)(act As Action(Of T))
+        steps.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(DirectCast(f, T))))
     End Sub
 
     Private Sub answering_Tick(sender As Object, e As EventArgs) Handles answering.Tick
