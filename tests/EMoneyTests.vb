@@ -71,7 +71,7 @@ Public Class EMoneyTests
                         screen.cmd_nana_Zandaka.PerformClick()
                         cashier.WaitFor(Function() screen.txt_mes.Text.Contains("残高"))
                         balance = screen.txt_mes.Text
-                        screen.Close()
+                        screen.cmd_shuryo.PerformClick()
                     End Sub)
                 cashier.Click(Of fm_EMoney)(menu.cmd_emony, Sub(screen) screen.cmd_waon.PerformClick())
             Finally
