@@ -44,7 +44,7 @@ Public Class fm_EMoney
         ' here.
         If InStr(AxOPOSCAT.ResponseCode, "Error") = 0 Then
             txt_mes.Text = txt_mes.Text + "ResponseCode:" + AxOPOSCAT.ResponseCode + vbCrLf
-            txt_mes.Text = txt_mes.Text & Teisu.ResponseCode_Get(AxOPOSCAT.ResponseCode)
+            txt_mes.Text = txt_mes.Text & Teisu.ResponseCode_Get(Val(AxOPOSCAT.ResponseCode))
         End If
         Timer_Stop()
         MsgBox("エラーが発生した為、決済端末への情報受渡しに失敗しました。詳細はメッセージを確認してください。")
@@ -167,10 +167,13 @@ Public Class fm_EMoney
                                           res = AxOPOSCAT.SubtractValue(wSequenceNo, Kyoutu.Timeout)
                                       End Sub)
         ' Wait blocks until the call returns, so res is read only after it is set. The payment
-        ' result itself arrives through OutputCompleteEvent or ErrorEvent.
+        ' result itself arrives through OutputCompleteEvent or ErrorEvent; a refused request
+        ' raises neither, so its codes are shown here.
         wTask.Wait()
 
         If res = 0 Then
+        Else
+            Command_ErrorDIS()
         End If
 
         System.Windows.Forms.Cursor.Current = OldCur
@@ -243,8 +246,9 @@ Public Class fm_EMoney
                    Kekka.wReceiptNO = UkeD.uReceiptNO
                    Kekka.wRegisterNO = UkeD.uRegisterNO
                    ' The outcome is written before the modal message box, so the record exists
-                   ' however long the cashier takes to dismiss it.
-                   Write_UkewatashiData()
+                   ' however long the cashier takes to dismiss it. A reprint is no payment, so its
+                   ' completion writes no result.
+                   If RePrint = False Then Write_UkewatashiData()
 
                    If RePrint = True Then
                        MsgBox("レシートの再印刷しました。" & vbCrLf & "リカバリモードが解除されたかご確認ください。")
@@ -328,8 +332,8 @@ Public Class fm_EMoney
     End Sub
 
     Public Sub Set_SeqNO()
-        'シーケンス番号はテキストボックスの初期表示業務時点の“ddhhmmss”であらかじめ設定されていなければならない
-        txt_seqNO.Text = Format(Now, "ddhhmmss")    'シーケンス番号
+        'シーケンス番号はテキストボックスの初期表示業務時点の“ddHHmmss”であらかじめ設定されていなければならない
+        txt_seqNO.Text = Format(Now, "ddHHmmss")    'シーケンス番号
     End Sub
 
     Private Sub fm_EMoney_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -349,7 +353,7 @@ Public Class fm_EMoney
             chk_TrainingMode.Checked = False
         End If
 
-        'シーケンス番号はテキストボックスの初期表示業務時点の“ddhhmmss”であらかじめ設定されていなければならない
+        'シーケンス番号はテキストボックスの初期表示業務時点の“ddHHmmss”であらかじめ設定されていなければならない
         Set_SeqNO()
 
     End Sub
@@ -406,6 +410,7 @@ Public Class fm_EMoney
             cmd_quicpay.Enabled = False
             cmd_id.Enabled = False
             cmd_applepay.Enabled = False
+            cmd_pitapa.Enabled = False
             cmd_cancel.Enabled = False
         End If
 
@@ -559,7 +564,8 @@ Public Class fm_EMoney
         If iresult = 0 Then
 
         Else
-
+            RePrint = False
+            Command_ErrorDIS()
         End If
 
     End Sub

@@ -13,8 +13,9 @@ Public Class fm_MEDIA_CREDIT
     Private timer_FromClose As Integer = 0
     Dim dis_Mode As Boolean = False
     ''' <summary>
-    ''' Set by the reprint button and cleared by OutputCompleteEvent or ErrorEvent. While True, a
-    ''' completed output shows the reprint message and does not start the automatic exit.
+    ''' Set by the reprint button and cleared by OutputCompleteEvent, ErrorEvent or a refused reprint
+    ''' request. While True, a completed output shows the reprint message and does not start the
+    ''' automatic exit.
     ''' </summary>
     Dim RePrint As Boolean = False
 
@@ -262,11 +263,11 @@ Public Class fm_MEDIA_CREDIT
     End Function
 
     ''' <summary>
-    ''' Request sequence number from day, 12-hour clock hour, minute and second. For example, day 25
-    ''' at 3:07:09 gives 25030709. The largest possible value, 31125959, fits in an Integer.
+    ''' Request sequence number from day, 24-hour clock hour, minute and second. For example, day 25
+    ''' at 15:07:09 gives 25150709. The largest possible value, 31235959, fits in an Integer.
     ''' </summary>
     Sub Set_SeqNO()
-        txt_seqNO.Text = Format(Now, "ddhhmmss")
+        txt_seqNO.Text = Format(Now, "ddHHmmss")
     End Sub
 
     Private Sub fm_MEDIA_CREDIT_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -453,7 +454,7 @@ Public Class fm_MEDIA_CREDIT
         Me.txt_mes.Text = Me.txt_mes.Text & Teisu.ResultCode_GetMessage(AxOPOSCAT.ResultCode)
         If InStr(AxOPOSCAT.ResponseCode, "Error") = 0 Then
             Me.txt_mes.Text = Me.txt_mes.Text & "ResponseCode:" & AxOPOSCAT.ResponseCode & vbCrLf
-            Me.txt_mes.Text = Me.txt_mes.Text & Teisu.ResponseCode_Get(CInt(AxOPOSCAT.ResponseCode))
+            Me.txt_mes.Text = Me.txt_mes.Text & Teisu.ResponseCode_Get(CInt(Val(AxOPOSCAT.ResponseCode)))
         End If
         Timer_Stop()
         MsgBox("エラーが発生した為、決済端末への情報受渡しに失敗しました。詳細はメッセージを確認してください。")
@@ -464,9 +465,8 @@ Public Class fm_MEDIA_CREDIT
         Dim rep As Integer = 0
         Dim cr As Cursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
-        ' 0 keeps later OutputCompleteEvent and ContinueEvent calls out of both branches.
-        ' ErrorEvent still records the failure.
-        Kyoutu.KessaiSHU = 0
+        ' Kyoutu.KessaiSHU keeps the waiting request's kind: a cancelled request ends in ErrorEvent,
+        ' which records the failure, and a sale that the terminal completes anyway is still written.
         'ポーリングタスクの取消
         Dim t As Task
         t = Task.Factory.StartNew(Sub()
@@ -818,8 +818,9 @@ Public Class fm_MEDIA_CREDIT
         Dim req As Integer = Integer.Parse(Me.txt_seqNO.Text)
 
         ' Set before the call, so OutputCompleteEvent shows the reprint message instead of
-        ' closing.
+        ' closing. KessaiSHU 0 keeps the reprint's completion out of both payment branches.
         RePrint = True
+        Kyoutu.KessaiSHU = 0
 
         Dim t As Task
         t = Task.Factory.StartNew(Sub()
@@ -830,6 +831,7 @@ Public Class fm_MEDIA_CREDIT
         If reJinR = 0 Then
 
         Else
+            RePrint = False
             Command_ErrorDIS()
         End If
         Cursor.Current = cr

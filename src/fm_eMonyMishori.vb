@@ -24,7 +24,7 @@ Public Class fm_eMonyMishori
 
     Private Sub showErrorData()
         txt_mes.Text = ""
-        txt_mes.Text = "  ResponseCode:    [" & AxOPOSCAT.ResponseCode & "]" & "[" + Teisu.ResponseCode_Get(CInt(AxOPOSCAT.ResponseCode)) + "]" & vbCrLf
+        txt_mes.Text = "  ResponseCode:    [" & AxOPOSCAT.ResponseCode & "]" & "[" + Teisu.ResponseCode_Get(CInt(Val(AxOPOSCAT.ResponseCode))) + "]" & vbCrLf
         txt_mes.Text = txt_mes.Text & "  ErrorcodeDetail: [" & AxOPOSCAT.Errorcodedetail & "]" & vbCrLf
         txt_mes.Text = txt_mes.Text & "  Message:         [" & AxOPOSCAT.Message & "]"
         Call Timer_Stop()
@@ -40,12 +40,11 @@ Public Class fm_eMonyMishori
         txt_mes.Text = txt_mes.Text & "ResponseCode:    [" & AxOPOSCAT.ResponseCode & "]" & vbCrLf
         txt_mes.Text = txt_mes.Text & "  ErrorcodeDetail: [" & AxOPOSCAT.Errorcodedetail & "]"
         ' An empty Balance means the result carried no balance; TryParse skips non-numeric text.
-        ' With "#,###", 1234 shows as 1,234, and 0 shows as an empty number because every digit is
-        ' optional.
+        ' With "#,##0", 1234 shows as 1,234 and 0 as 0.
         If AxOPOSCAT.Balance.ToString <> "" Then
             Dim bdec As Decimal
             If Decimal.TryParse(AxOPOSCAT.Balance, bdec) Then
-                txt_mes.Text = txt_mes.Text & vbCrLf & "残高: [" & Format(bdec, "#,###") & "円]"
+                txt_mes.Text = txt_mes.Text & vbCrLf & "残高: [" & Format(bdec, "#,##0") & "円]"
             End If
         End If
         '非同期にて結果を返すメソッドをコールしたときは、OutputCompleteイベントが入る。
@@ -69,7 +68,7 @@ Public Class fm_eMonyMishori
         Execute_Command(cmb_service.Text, "GetLastAlarmSuccessReceipt")
     End Sub
 
-    Sub Execute_Command(ByVal Service_Name As String, ByVal exeComm As String)
+    Async Sub Execute_Command(ByVal Service_Name As String, ByVal exeComm As String)
         Dim intRet As Integer
         Dim SeqNO As Integer
         txt_mes.Clear()
@@ -77,7 +76,7 @@ Public Class fm_eMonyMishori
             MsgBox("リクエストシーケンス番号が不正です。")
             Exit Sub
         End If
-        ' The progress bar runs until OutputCompleteEvent or ErrorEvent calls Timer_Stop.
+        ' The progress bar runs until OutputCompleteEvent, ErrorEvent or a refused call stops it.
         Timer_Start()
         KessaiSHU = 10
 
@@ -118,10 +117,13 @@ Public Class fm_eMonyMishori
                 bHikisu = False
         End Select
         If bHikisu = True Then
-            ' The UI thread blocks here until the terminal call returns; intRet is written inside
-            ' the task and is read only after Wait.
-            vTaskID.Wait()
+            ' The UI thread stays free while the terminal call runs, so the progress bar ticks and
+            ' the result events can Invoke; intRet is written inside the task and is read only
+            ' after it. A refused call raises no event, so its codes are shown here.
+            Await vTaskID
             If intRet = 0 Then
+            Else
+                Call showErrorData()
             End If
         End If
         Cursor.Current = wCursor
@@ -229,9 +231,9 @@ Public Class fm_eMonyMishori
         Call Set_SeqNO()
     End Sub
     Sub Set_SeqNO()
-        ' hh is the 12-hour clock, so 15:07:09 on the 25th gives 25030709, the same as 03:07:09
-        ' that day; the value stays below 32000000 and fits an Integer.
-        Me.txt_seqNO.Text = Format(Now, "ddhhmmss")
+        ' HH is the 24-hour clock, so 15:07:09 on the 25th gives 25150709; the value stays below
+        ' 32000000 and fits an Integer.
+        Me.txt_seqNO.Text = Format(Now, "ddHHmmss")
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

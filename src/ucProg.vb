@@ -55,9 +55,10 @@ Public Class ucProg
             If _pgType = 0 Then
 
                 '描画バーの進捗率を求める
-                percent = (Me.Value - Me.Minimum) / (Me.Maximum - Me.Minimum)
+                percent = If(Me.Maximum > Me.Minimum, (Me.Value - Me.Minimum) / (Me.Maximum - Me.Minimum), 0)
 
-                ' Example: Minimum 0, Maximum 200 and Value 50 give 0.25, shown as "25%".
+                ' Example: Minimum 0, Maximum 200 and Value 50 give 0.25, shown as "25%". An empty
+                ' range, Maximum equal to Minimum, shows "0%".
                 stringPercent = String.Format("{0}%", CInt(percent * 100))
 
                 textFormat = System.Windows.Forms.TextFormatFlags.HorizontalCenter Or _

@@ -45,8 +45,11 @@ Public Class CreditTests
         End Using
     End Sub
 
-    <Fact>
-    Sub TwoStepCreditChecksTheCardThenCompletes()
+    ''' <summary>A cancel between the steps finds nothing waiting, so the sale still completes.</summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Sub TwoStepCreditChecksTheCardThenCompletes(cancelBetween As Boolean)
         Using cashier As New Cashier()
             Dim menu = cashier.StartMenu()
             Dim secondEnabled As Boolean
@@ -55,6 +58,7 @@ Public Class CreditTests
                     ShowTwoStep(screen)
                     screen.cmd_JpoCredit01.PerformClick()
                     secondEnabled = cashier.WaitFor(Function() screen.cmd_JpoCredit02.Enabled)
+                    If cancelBetween Then screen.cmd_cancel.PerformClick()
                     screen.cmd_JpoCredit02.PerformClick()
                 End Sub)
             Assert.True(secondEnabled)
@@ -119,13 +123,21 @@ Public Class CreditTests
         End Using
     End Sub
 
-    <Fact>
-    Sub ReprintKeepsTheScreenOpen()
+    ''' <summary>After a cancelled sale the reprint leaves its failed result as it is.</summary>
+    <Theory>
+    <InlineData(False, Nothing)>
+    <InlineData(True, "0,,000123,02")>
+    Sub ReprintKeepsTheScreenOpen(afterFailedSale As Boolean, result As String)
         Using cashier As New Cashier()
             Dim menu = cashier.StartMenu()
             Dim exiting As Boolean = True
             cashier.Click(Of fm_MEDIA_CREDIT)(menu.cmd_credit,
                 Sub(screen)
+                    If afterFailedSale Then
+                        screen.cmd_Credit01.PerformClick()
+                        screen.cmd_cancel.PerformClick()
+                        cashier.WaitFor(Function() Cashier.Result() IsNot Nothing)
+                    End If
                     screen.cmd_printretry.PerformClick()
                     cashier.WaitFor(Function() cashier.Messages.Count > 0)
                     exiting = screen.Timer_close.Enabled
@@ -133,6 +145,7 @@ Public Class CreditTests
                 End Sub)
             Assert.StartsWith("レシートの再印刷しました。", cashier.Messages.Single())
             Assert.False(exiting)
+            Assert.Equal(result, Cashier.Result())
         End Using
     End Sub
 

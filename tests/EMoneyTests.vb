@@ -39,6 +39,26 @@ Public Class EMoneyTests
     End Sub
 
     <Fact>
+    Sub RequestWhileOneWaitsIsRefusedWithItsCodes()
+        Using cashier As New Cashier()
+            Dim menu = cashier.StartMenu()
+            Dim shown As String = Nothing
+            Dim running As Boolean = True
+            cashier.Click(Of fm_EMoney)(menu.cmd_emony,
+                Sub(screen)
+                    screen.cmd_hanbetu.PerformClick()
+                    screen.cmd_waon.PerformClick()
+                    shown = screen.txt_mes.Text
+                    running = screen.Timer1.Enabled
+                    screen.Close()
+                End Sub)
+            Assert.StartsWith("ResultCode:113" & vbCrLf & "デバイスがコマンドを受け付けることができません。ResponseCode:0101", shown)
+            Assert.False(running)
+            Assert.Equal("エラーが発生した為、決済端末への情報受渡しに失敗しました。詳細はメッセージを確認してください。", cashier.Messages.Single())
+        End Using
+    End Sub
+
+    <Fact>
     Sub ReprintKeepsTheScreenOpen()
         Using cashier As New Cashier()
             Dim menu = cashier.StartMenu()
@@ -52,6 +72,7 @@ Public Class EMoneyTests
                 End Sub)
             Assert.StartsWith("レシートの再印刷しました。", cashier.Messages.Single())
             Assert.False(exiting)
+            Assert.Null(Cashier.Result())
         End Using
     End Sub
 
@@ -125,6 +146,11 @@ Public Class EMoneyTests
                     paidAllowed.Add(screen.cmd_shuuryou_seiritu.Enabled)
                     screen.cmb_service.SelectedIndex = 4
                     paidAllowed.Add(screen.cmd_shuuryou_seiritu.Enabled)
+                    screen.cmd_nana_Zandaka.PerformClick()
+                    screen.cmd_nana_Zandaka.PerformClick()
+                    cashier.WaitFor(Function() screen.txt_mes.Text <> "")
+                    answers.Add(screen.txt_mes.Text)
+                    cashier.WaitFor(Function() screen.txt_mes.Text.StartsWith("[OutputCompleteEvent]"))
                     For Each query In {screen.cmd_nana_Zandaka, screen.cmd_nana_Receipt, screen.cmd_waon_Rireki}
                         query.PerformClick()
                         cashier.WaitFor(Function() screen.txt_mes.Text <> "")
@@ -133,8 +159,9 @@ Public Class EMoneyTests
                     screen.cmd_shuuryou_seiritu.PerformClick()
                 End Sub)
             Assert.Equal({False, True}, paidAllowed)
-            Assert.EndsWith("残高: [10,000円]", answers(0))
-            Assert.All(answers, Sub(answer) Assert.StartsWith("[OutputCompleteEvent]", answer))
+            Assert.StartsWith("  ResponseCode:    [0101][コマンドシーケンス異常]", answers(0))
+            Assert.EndsWith("残高: [10,000円]", answers(1))
+            Assert.All(answers.Skip(1), Sub(answer) Assert.StartsWith("[OutputCompleteEvent]", answer))
             Assert.Equal("1,nanaco,000123,02", Cashier.Result())
             Assert.Equal({"今回の処理未了分を「決済成立」としました。"}, cashier.Messages)
             Assert.True(menu.Visible)
