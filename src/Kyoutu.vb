@@ -89,8 +89,7 @@ Module Kyoutu
         On Error GoTo MyError
 
         Dim iniFilePath As String
-        Dim exeName As String
-        Dim wPath As String
+        Dim exeFolder As String
         Dim stSize As Integer
 
         '構造体配列の初期化
@@ -103,24 +102,22 @@ Module Kyoutu
 
 
         'INIファイルのフルパスを作成
-        exeName = My.Application.Info.DirectoryPath
-        iniFilePath = exeName & "\LocalSet.ini"
+        exeFolder = My.Application.Info.DirectoryPath
+        iniFilePath = exeFolder & "\LocalSet.ini"
         Dim StrINI As StringBuilder
         'IPｱﾄﾞﾚｽ
         StrINI = New StringBuilder(300)
-        wPath = iniFilePath
         ' The 300-character buffer caps a value at 299 characters, so longer values are cut.
         stSize = GetPrivateProfileString("device_pos", "TCP_Addr", _
-                  "Error", StrINI, StrINI.Capacity, wPath)
+                  "Error", StrINI, StrINI.Capacity, iniFilePath)
         ' A missing key leaves the text "Error" here rather than an empty string.
         If stSize >= 0 Then DevP.IP_Address = StrINI.ToString
 
 
         'ポート番号
-        wPath = iniFilePath
         StrINI = New StringBuilder(300)
         stSize = GetPrivateProfileString("device_pos", "TCP_PortNo", _
-                  "Error", StrINI, StrINI.Capacity, wPath)
+                  "Error", StrINI, StrINI.Capacity, iniFilePath)
 
         ' A missing or non-numeric port makes Integer.Parse raise. That jumps to MyError and fails
         ' the whole read.
@@ -128,10 +125,9 @@ Module Kyoutu
 
 
         'テストモード
-        wPath = iniFilePath
         StrINI = New StringBuilder(300)
         stSize = GetPrivateProfileString("mode_pos", "TestMode", _
-                  "Error", StrINI, StrINI.Capacity, wPath)
+                  "Error", StrINI, StrINI.Capacity, iniFilePath)
         If stSize >= 0 Then
             ' Only "false", in any letter case, turns test mode off. A missing key reads as
             ' "Error" and keeps test mode on.
@@ -143,24 +139,21 @@ Module Kyoutu
         End If
 
         'モード設定
-        wPath = iniFilePath
         StrINI = New StringBuilder(300)
         stSize = GetPrivateProfileString("Kekka", "w_Mode", _
-                  "Error", StrINI, StrINI.Capacity, wPath)
+                  "Error", StrINI, StrINI.Capacity, iniFilePath)
         ' 0 puts the result file beside the executable; any other number uses w_Folder.
         If stSize >= 0 Then DevP.w_Mode = Integer.Parse(StrINI.ToString)
 
 
-        wPath = iniFilePath
         StrINI = New StringBuilder(300)
         stSize = GetPrivateProfileString("Kekka", "w_Folder", _
-                  "Error", StrINI, StrINI.Capacity, wPath)
+                  "Error", StrINI, StrINI.Capacity, iniFilePath)
         If stSize >= 0 Then DevP.w_Folder = StrINI.ToString
 
-        wPath = iniFilePath
         StrINI = New StringBuilder(300)
         stSize = GetPrivateProfileString("Kekka", "w_FileName", _
-                  "Error", StrINI, StrINI.Capacity, wPath)
+                  "Error", StrINI, StrINI.Capacity, iniFilePath)
         If stSize >= 0 Then DevP.w_FileName = StrINI.ToString
 
 
