@@ -60,22 +60,22 @@ Module Teisu
     ''' </summary>
     Function ResponseCode_Get(ByVal ResCD As Integer)
         Select Case ResCD
-            Case "0100"
+            Case OPOS_ResponseCode.OPOS_R_COMMAND_MITEIGI
                 Return ("コマンド未定義")
-            Case "0110"  'キャンセル
+            Case OPOS_ResponseCode.OPOS_R_CANCEL  'キャンセル
                 Return ("キャンセル")
-            Case "0101"
+            Case OPOS_ResponseCode.OPOS_R_COMMAN_SEQUENCE_IJYOU
                 Return ("コマンドシーケンス異常")
-            Case "0102"
+            Case OPOS_ResponseCode.OPOS_R_COMMAND_PARAMETER
                 Return ("コマンドパラメータ異常")
-            Case "0129"
+            Case OPOS_ResponseCode.OPOS_R_DEVICE_OBSTACLE
                 Return ("デバイスで障害が発生")
-            Case "0130"
+            Case OPOS_ResponseCode.OPOS_R_POS_LOOSE_LINKAGE
                 Return ("POS連動解除中")
-            Case "0140"
+            Case OPOS_ResponseCode.OPOS_R_NOT_RETURNED_REPLY
                 Return ("未返却応答データ残存")
             ' Example: 1001 returns "サービス停止中".
-            Case "1001"
+            Case OPOS_ResponseCode.OPOS_R_SERVICE_STOPPED
                 Return ("サービス停止中")
 
             ' Any code not listed, including 0, gives the generic unknown-error text.
@@ -200,8 +200,8 @@ Module Teisu
     ' ResponseCode定数
     Public Structure OPOS_ResponseCode
         ''' <summary>
-        ''' Four-digit codes are kept as strings to hold the leading zeros. ResponseCode_Get lists
-        ''' the same codes and needs the same changes.
+        ''' Four-digit codes are kept as strings to hold the leading zeros. ResponseCode_Get matches
+        ''' on these names, so a new code needs its Case there too.
         ''' </summary>
         Public Const OPOS_R_COMMAND_MITEIGI As String = "0100"                  '	コマンド未定義		
         Public Const OPOS_R_CANCEL As String = "0110"  	                      '	キャンセル		
