@@ -24,7 +24,7 @@ Public Class fm_EMoney
                                           iresult = AxOPOSCAT.ClearOutput()
                                       End Sub)
         wTask.Wait()
-        If iresult = 0 Then
+        If iresult = OPOS_ResultCode.OPOS_SUCCESS Then
             txt_mes.Clear()
             txt_mes.Text = "決済端末へキャンセルデータを送付しました。" & vbCrLf &
                                 "※決済端末の処理状態により、キャンセルできない場合があります。" & vbCrLf &
@@ -171,7 +171,7 @@ Public Class fm_EMoney
         ' raises neither, so its codes are shown here.
         wTask.Wait()
 
-        If res = 0 Then
+        If res = OPOS_ResultCode.OPOS_SUCCESS Then
         Else
             Command_ErrorDIS()
         End If
@@ -234,7 +234,7 @@ Public Class fm_EMoney
                    Timer_Stop()
                    '正常終了策はこちらに実装する
                    '後処理をここに実装する
-                   Kekka.ok_Ng = 1 '0;ｴﾗｰ、1;正常終了
+                   Kekka.ok_Ng = MODORI_KEKKA.OK '0;ｴﾗｰ、1;正常終了
                    ' The terminal reports "Suica" for transit IC cards. It is recorded under the
                    ' same label as the button, and other services are recorded exactly as
                    ' reported.
@@ -281,7 +281,7 @@ Public Class fm_EMoney
 
                    Timer_Stop()
 
-                   Kekka.ok_Ng = 0 '0;ｴﾗｰ、1;正常終了
+                   Kekka.ok_Ng = MODORI_KEKKA.NG '0;ｴﾗｰ、1;正常終了
                    If StrConv(AxOPOSCAT.CurrentService, VbStrConv.Lowercase) = "suica" Then
                        Kekka.ServiceName = "交通系IC"
                    Else
@@ -369,7 +369,7 @@ Public Class fm_EMoney
         ' reached only when Open returned 0.
         iResult = AxOPOSCAT.Open("Vesca.CAT.001")
         txt_mes.Clear()
-        If iResult <> 0 Then
+        If iResult <> OPOS_ResultCode.OPOS_SUCCESS Then
             res = -1
             MsgBox("決済端末デバイスのオープンに失敗しました。" & Kyoutu.Tojiru_STR)
             txt_mes.Text = "決済端末デバイスのオープンに失敗しました。" + vbCrLf
@@ -383,7 +383,7 @@ Public Class fm_EMoney
             AxOPOSCAT.TCP_PortNo = DevP.Port_NO     'ﾎﾟｰﾄNo
 
             iResult = AxOPOSCAT.ClaimDevice(Kyoutu.Timeout)
-            If iResult <> 0 Then
+            If iResult <> OPOS_ResultCode.OPOS_SUCCESS Then
                 res = -2
                 MsgBox("決済端末デバイスのクレームに失敗しました。" & Kyoutu.Tojiru_STR)
                 txt_mes.Text = txt_mes.Text + "決済端末デバイスのクレームに失敗しました。" + vbCrLf
@@ -426,7 +426,7 @@ Public Class fm_EMoney
         iResult = AxOPOSCAT.ReleaseDevice
         Dim res As Integer = 0
         txt_mes.Clear()
-        If iResult <> 0 Then
+        If iResult <> OPOS_ResultCode.OPOS_SUCCESS Then
             res = -1
             MsgBox("決済端末デバイスのリリースに失敗しました。")
             txt_mes.Text = "決済端末デバイスのリリースに失敗しました。" + vbCrLf
@@ -434,7 +434,7 @@ Public Class fm_EMoney
             txt_mes.Text = "決済端末デバイスをリリースしました。" + vbCrLf
         End If
         iResult = AxOPOSCAT.Close
-        If iResult <> 0 Then
+        If iResult <> OPOS_ResultCode.OPOS_SUCCESS Then
             res = -2
             MsgBox("決済端末デバイスのクローズに失敗しました。")
             txt_mes.Text = txt_mes.Text + "決済端末デバイスをクローズに失敗しました。" + vbCrLf
@@ -561,7 +561,7 @@ Public Class fm_EMoney
                                       End Sub)
 
         wTask.Wait()
-        If iresult = 0 Then
+        If iresult = OPOS_ResultCode.OPOS_SUCCESS Then
 
         Else
             RePrint = False

@@ -162,7 +162,7 @@ Public Class fm_MEDIA_CREDIT
 
         ' A nonzero result means the request itself was refused. Command_ErrorDIS shows the codes
         ' and stops the progress display.
-        If reJPOCreditSales <> 0 Then
+        If reJPOCreditSales <> OPOS_ResultCode.OPOS_SUCCESS Then
             Command_ErrorDIS()
         End If
         Cursor.Current = cr
@@ -218,7 +218,7 @@ Public Class fm_MEDIA_CREDIT
                                   End Sub)
         t.Wait()
 
-        If ret <> 0 Then
+        If ret <> OPOS_ResultCode.OPOS_SUCCESS Then
             Command_ErrorDIS()
         End If
         Cursor.Current = cr
@@ -312,7 +312,7 @@ Public Class fm_MEDIA_CREDIT
         ret = 0
         JpoRC = Me.AxOPOSCAT.Open("Vesca.CAT.001")
         txt_mes.Clear()
-        If JpoRC <> 0 Then
+        If JpoRC <> OPOS_ResultCode.OPOS_SUCCESS Then
             ret = -1
             MsgBox("決済端末デバイスのオープンに失敗しました。" & Kyoutu.Tojiru_STR)
             txt_mes.Text = "決済端末デバイスのオープンに失敗しました。" & vbCrLf
@@ -325,7 +325,7 @@ Public Class fm_MEDIA_CREDIT
             AxOPOSCAT.TCP_Addr = Kyoutu.DevP.IP_Address
             AxOPOSCAT.TCP_PortNo = Kyoutu.DevP.Port_NO
             JpoRC = Me.AxOPOSCAT.ClaimDevice(Kyoutu.Timeout)
-            If JpoRC <> 0 Then
+            If JpoRC <> OPOS_ResultCode.OPOS_SUCCESS Then
                 ret = -2
                 MsgBox("決済端末デバイスのクレームに失敗しました。" & Kyoutu.Tojiru_STR)
                 txt_mes.Text = txt_mes.Text & "決済端末デバイスのクレームに失敗しました。" & vbCrLf
@@ -365,7 +365,7 @@ Public Class fm_MEDIA_CREDIT
         JpoRC = Me.AxOPOSCAT.ReleaseDevice()
         ret = 0
         txt_mes.Clear()
-        If JpoRC <> 0 Then
+        If JpoRC <> OPOS_ResultCode.OPOS_SUCCESS Then
             ret = -1
             MsgBox("決済端末デバイスのリリースに失敗しました。")
             Me.txt_mes.Text = "決済端末デバイスのリリースに失敗しました。" & vbCrLf
@@ -373,7 +373,7 @@ Public Class fm_MEDIA_CREDIT
             Me.txt_mes.Text = "決済端末デバイスをリリースしました。" & vbCrLf
         End If
         JpoRC = Me.AxOPOSCAT.Close()
-        If JpoRC <> 0 Then
+        If JpoRC <> OPOS_ResultCode.OPOS_SUCCESS Then
             ret = -2
             MsgBox("決済端末デバイスのクローズに失敗しました。")
 
@@ -437,7 +437,7 @@ Public Class fm_MEDIA_CREDIT
                                   End Sub)
         t.Wait()
 
-        If ret <> 0 Then
+        If ret <> OPOS_ResultCode.OPOS_SUCCESS Then
             Command_ErrorDIS()
         End If
         Cursor.Current = cr
@@ -476,7 +476,7 @@ Public Class fm_MEDIA_CREDIT
 
         ' Zero only means the cancel was sent. Whether it took effect is reported later by an
         ' event, as the message tells the operator.
-        If rep = 0 Then
+        If rep = OPOS_ResultCode.OPOS_SUCCESS Then
             txt_mes.Clear()
             txt_mes.Text = "決済端末へキャンセルデータを送付しました。" & vbCrLf & "※決済端末の処理状態により、キャンセルできない場合があります。" & vbCrLf & "　キャンセルできた場合は、メッセージに表示されます。"
 
@@ -519,9 +519,9 @@ Public Class fm_MEDIA_CREDIT
                                             ' so only the brand is refreshed here.
                                             Kyoutu.Ksi.Brand = strValue
 
-                                            ' 1 records success. Write_UkewatashiData hands the
+                                            ' OK records success. Write_UkewatashiData hands the
                                             ' result back to the register.
-                                            Kyoutu.Kekka.ok_Ng = 1
+                                            Kyoutu.Kekka.ok_Ng = MODORI_KEKKA.OK
                                             Kyoutu.Kekka.ServiceName = strValue
                                             Kyoutu.Kekka.wReceiptNO = Kyoutu.UkeD.uReceiptNO
                                             Kyoutu.Kekka.wRegisterNO = Kyoutu.UkeD.uRegisterNO
@@ -542,7 +542,7 @@ Public Class fm_MEDIA_CREDIT
                                             AxOPOSCAT.RetrieveResultInformation("brand", strValue)
                                             Kyoutu.Ksi.Brand = strValue
 
-                                            Kyoutu.Kekka.ok_Ng = 1
+                                            Kyoutu.Kekka.ok_Ng = MODORI_KEKKA.OK
                                             Kyoutu.Kekka.ServiceName = strValue
                                             Kyoutu.Kekka.wReceiptNO = Kyoutu.UkeD.uReceiptNO
                                             Kyoutu.Kekka.wRegisterNO = Kyoutu.UkeD.uRegisterNO
@@ -593,7 +593,7 @@ Public Class fm_MEDIA_CREDIT
                                             cmd_JpoCredit02.Enabled = False
                                         End If
 
-                                        Kyoutu.Kekka.ok_Ng = 0
+                                        Kyoutu.Kekka.ok_Ng = MODORI_KEKKA.NG
                                         Kyoutu.Kekka.ServiceName = AxOPOSCAT.CurrentService
                                         Kyoutu.Kekka.wReceiptNO = Kyoutu.UkeD.uReceiptNO
                                         Kyoutu.Kekka.wRegisterNO = Kyoutu.UkeD.uRegisterNO
@@ -677,7 +677,7 @@ Public Class fm_MEDIA_CREDIT
                                   End Sub)
         t.Wait()
 
-        If ret <> 0 Then
+        If ret <> OPOS_ResultCode.OPOS_SUCCESS Then
             Command_ErrorDIS()
         End If
         Cursor.Current = cr
@@ -828,7 +828,7 @@ Public Class fm_MEDIA_CREDIT
                                   End Sub)
         t.Wait()
         ' Nothing is done on success here; the reprint result arrives as an event.
-        If reJinR = 0 Then
+        If reJinR = OPOS_ResultCode.OPOS_SUCCESS Then
 
         Else
             RePrint = False

@@ -121,7 +121,7 @@ Public Class fm_eMonyMishori
             ' the result events can Invoke; intRet is written inside the task and is read only
             ' after it. A refused call raises no event, so its codes are shown here.
             Await vTaskID
-            If intRet = 0 Then
+            If intRet = OPOS_ResultCode.OPOS_SUCCESS Then
             Else
                 Call showErrorData()
             End If
@@ -253,7 +253,7 @@ Public Class fm_eMonyMishori
 
         intRet = AxOPOSCAT.Open("Vesca.CAT.001")
         txt_mes.Clear()
-        If intRet <> 0 Then
+        If intRet <> OPOS_ResultCode.OPOS_SUCCESS Then
             i_result = -1
             MsgBox("決済端末デバイスのオープンに失敗しました。" & Tojiru_STR)
             Me.txt_mes.Text = "決済端末デバイスのオープンに失敗しました。" & vbCrLf
@@ -264,7 +264,7 @@ Public Class fm_eMonyMishori
             AxOPOSCAT.TCP_Addr = DevP.IP_Address
             AxOPOSCAT.TCP_PortNo = DevP.Port_NO
             intRet = AxOPOSCAT.ClaimDevice(Timeout)
-            If intRet <> 0 Then
+            If intRet <> OPOS_ResultCode.OPOS_SUCCESS Then
                 i_result = -2
                 MsgBox("決済端末デバイスのクレームに失敗しました。" & Tojiru_STR)
                 Me.txt_mes.Text = txt_mes.Text & "決済端末デバイスのクレームに失敗しました。" & vbCrLf
@@ -295,7 +295,7 @@ Public Class fm_eMonyMishori
         Call Timer_Stop()
         intRet = AxOPOSCAT.ReleaseDevice()
         txt_mes.Clear()
-        If intRet <> 0 Then
+        If intRet <> OPOS_ResultCode.OPOS_SUCCESS Then
             i_result = -1
             MsgBox("決済端末デバイスのリリースに失敗しました。")
             Me.txt_mes.Text = "決済端末デバイスのリリースに失敗しました。" & vbCrLf
@@ -303,7 +303,7 @@ Public Class fm_eMonyMishori
             Me.txt_mes.Text = "決済端末デバイスをリリースしました。" & vbCrLf
         End If
         intRet = AxOPOSCAT.Close()
-        If intRet <> 0 Then
+        If intRet <> OPOS_ResultCode.OPOS_SUCCESS Then
             i_result = -2
             MsgBox("決済端末デバイスのクローズに失敗しました。")
             Me.txt_mes.Text = txt_mes.Text & "決済端末デバイスをクローズに失敗しました。" & vbCrLf
@@ -327,7 +327,7 @@ Public Class fm_eMonyMishori
     ''' FormClosing.
     ''' </summary>
     Private Sub cmd_shuuryou_seiritu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_shuuryou_seiritu.Click
-        Kekka.ok_Ng = 1
+        Kekka.ok_Ng = MODORI_KEKKA.OK
         Kekka.ServiceName = cmb_service.Text
         Kekka.wReceiptNO = UkeD.uReceiptNO
         Kekka.wRegisterNO = UkeD.uRegisterNO
