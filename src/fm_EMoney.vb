@@ -59,18 +59,17 @@ Public Class fm_EMoney
     ''' fixed. On failure the exception text is shown with the failing field as the title.
     ''' </summary>
     Public Function Check_Kingaku() As Boolean
-        Dim aaa As Integer = 0
+        Dim iSeqNo As Integer = 0
         Dim iKingaku As Decimal = 0
         Dim iTaxOthers As Decimal = 0
         Dim iTimeout As Integer = -1
-        Dim termRetry As Integer = -1
         Dim ErrMess As String = ""
         Dim flag As Boolean = True      'チェック結果
 
         Try
             'シーケンス番号をチェック
             ErrMess = "SequenceNumber"
-            aaa = Int32.Parse(txt_seqNO.Text)
+            iSeqNo = Int32.Parse(txt_seqNO.Text)
 
             '金額をチェック
             ErrMess = "Amount"
@@ -293,16 +292,11 @@ Public Class fm_EMoney
 
                    '金額が不一致の時は電子マネー決済に金額・成否を確認してください
                    Dim I_Code As Integer
-                   ' TryParse returns a Boolean and VB stores True as -1, so negating it leaves
-                   ' I_Code as 1 when the last three characters parse and 0 when they do not. The
-                   ' parsed number itself is overwritten, which is why it is parsed again below.
-                   I_Code = -Integer.TryParse(Strings.Right(AxOPOSCAT.Errorcodedetail, 3), I_Code)
-                   If I_Code <> 0 Then
-                       Dim iaa As Integer = Integer.Parse(Strings.Right(AxOPOSCAT.Errorcodedetail, 3))
+                   If Integer.TryParse(Strings.Right(AxOPOSCAT.Errorcodedetail, 3), I_Code) Then
                        ' Only these two detail codes lead to the prompt to check whether the
                        ' previous transaction went through. Every other error just shows the
                        ' codes.
-                       If iaa = 802 Or iaa = 803 Then
+                       If I_Code = 802 Or I_Code = 803 Then
                            '直前のメイン処理の状態を確認してしてください
                            eMoney_Mishori_Kakunin(AxOPOSCAT.CurrentService)
                        End If

@@ -234,7 +234,6 @@ Public Class fm_MEDIA_CREDIT
         Dim TaxOthers As Decimal = 0
         Dim req As Integer = 0
         Dim Timeout As Integer = -1
-        Dim i As Integer = -1
         Dim mes As String = ""
         Try
             ' Holds the name of the field being parsed, so the message box caption shows which
@@ -810,7 +809,7 @@ Public Class fm_MEDIA_CREDIT
     End Sub
 
     Private Sub cmd_printretry_Click(sender As Object, e As EventArgs) Handles cmd_printretry.Click
-        Dim reJinR As Integer = 0
+        Dim rePrintRetry As Integer = 0
         Dim cr As Cursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
         ' Each reprint request gets its own sequence number.
@@ -824,11 +823,11 @@ Public Class fm_MEDIA_CREDIT
 
         Dim t As Task
         t = Task.Factory.StartNew(Sub()
-                                      reJinR = AxOPOSCAT.PrintRetry(req)
+                                      rePrintRetry = AxOPOSCAT.PrintRetry(req)
                                   End Sub)
         t.Wait()
         ' Nothing is done on success here; the reprint result arrives as an event.
-        If reJinR = OPOS_ResultCode.OPOS_SUCCESS Then
+        If rePrintRetry = OPOS_ResultCode.OPOS_SUCCESS Then
 
         Else
             RePrint = False

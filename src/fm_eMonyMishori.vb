@@ -105,14 +105,14 @@ Public Class fm_eMonyMishori
         intRet = AxOPOSCAT.SetParameterInformation("apStatusOption", "1") '任意
         intRet = AxOPOSCAT.SetParameterInformation("terminalPrint", "true") '任意
         bHikisu = True
-        Dim vTaskID
+        Dim wTask As Task
         Select Case exeComm
             Case "ReadValue"
-                vTaskID = System.Threading.Tasks.Task.Factory.StartNew(Sub() intRet = AxOPOSCAT.ReadValue(SeqNO, Timeout))
+                wTask = System.Threading.Tasks.Task.Factory.StartNew(Sub() intRet = AxOPOSCAT.ReadValue(SeqNO, Timeout))
             Case "GetLastAlarmSuccessReceipt"
-                vTaskID = System.Threading.Tasks.Task.Factory.StartNew(Sub() intRet = AxOPOSCAT.GetLastAlarmSuccessReceipt(SeqNO, Timeout))
+                wTask = System.Threading.Tasks.Task.Factory.StartNew(Sub() intRet = AxOPOSCAT.GetLastAlarmSuccessReceipt(SeqNO, Timeout))
             Case "CardHistory"
-                vTaskID = System.Threading.Tasks.Task.Factory.StartNew(Sub() intRet = AxOPOSCAT.CardHistory(SeqNO, Timeout))
+                wTask = System.Threading.Tasks.Task.Factory.StartNew(Sub() intRet = AxOPOSCAT.CardHistory(SeqNO, Timeout))
             Case Else
                 bHikisu = False
         End Select
@@ -120,7 +120,7 @@ Public Class fm_eMonyMishori
             ' The UI thread stays free while the terminal call runs, so the progress bar ticks and
             ' the result events can Invoke; intRet is written inside the task and is read only
             ' after it. A refused call raises no event, so its codes are shown here.
-            Await vTaskID
+            Await wTask
             If intRet = OPOS_ResultCode.OPOS_SUCCESS Then
             Else
                 Call showErrorData()
@@ -172,7 +172,6 @@ Public Class fm_eMonyMishori
         Dim Amount As Decimal = 0
         Dim TaxOthers As Decimal = 0
         Dim Timeout As Integer = -1
-        Dim Service As Integer = -1
         Dim item As String = ""
         Dim fret As Boolean = True
         Try
@@ -317,8 +316,7 @@ Public Class fm_eMonyMishori
     ''' The device is opened at Shown, after Load has set the brand and the sequence number.
     ''' </summary>
     Private Sub fm_eMonyMishori_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        Dim wti As Integer
-        wti = Device_Open_Claim()
+        Device_Open_Claim()
         txtMES_SET(txt_mes)
     End Sub
 

@@ -42,7 +42,7 @@ Public Class ucProg
         Dim percent As Double
         Dim textFormat As System.Windows.Forms.TextFormatFlags
         Dim g As Drawing.Graphics
-        Dim flont As Drawing.Font
+        Dim textFont As Drawing.Font
         Dim text As String
 
         ' The base control paints first, so the text drawn afterwards stays on top.
@@ -74,7 +74,7 @@ Public Class ucProg
             Else
 
                 ' A new font is made on each repaint and disposed after drawing.
-                flont = New Drawing.Font("Arial", 12, Drawing.FontStyle.Regular)
+                textFont = New Drawing.Font("Arial", 12, Drawing.FontStyle.Regular)
                 text = pgText
 
                 textFormat = System.Windows.Forms.TextFormatFlags.HorizontalCenter Or _
@@ -83,10 +83,10 @@ Public Class ucProg
 
                 g = Me.CreateGraphics()
                 TextRenderer.DrawText( _
-                    g, text, flont, Me.ClientRectangle, _
+                    g, text, textFont, Me.ClientRectangle, _
                     System.Drawing.SystemColors.ControlText, textFormat)
                 g.Dispose()
-                flont.Dispose()
+                textFont.Dispose()
 
             End If
 
